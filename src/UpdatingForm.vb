@@ -22,7 +22,7 @@ Public Class UpdatingForm
     End Sub
 
     Private Sub Update_Timer_Tick(sender As Object, e As EventArgs) Handles Update_Timer.Tick
-        Dim InternetURL As String = "https://downloads.example/aSysPanelSetup.msi"
+        Dim InternetURL As String = If(Environment.GetEnvironmentVariable("ASYSPANEL_UPDATE_URL"), "https://downloads.example/aSysPanelSetup.msi")
         Dim LocalPath As String = globalvariables.localappdata + "\ValdaNix\aSysPanel\aSysPanelSetup.msi"
 
         Try
