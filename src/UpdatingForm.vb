@@ -30,6 +30,7 @@ Public Class UpdatingForm
             WebClient.DownloadFile(InternetURL, LocalPath)
         Catch ex As Exception
             Update_Message_Label.Text = "The update encountered an error! Wait a moment to allow the update to run again. If you see this error message again then please download the latest update manually from our website. Please contact our support email for further assistance if neeeded. ERROR CODE: 01"
+            Exit Sub
         End Try
 
         Dim AppStartupPath = Application.StartupPath + "\aSysPanel.exe"

@@ -15,7 +15,8 @@ Public Class UpdateTests
         Probe.Stop()
     End Function
 
-    Private Function Serve(Content As Byte()) As String
+    'Answers the first Failures requests with an error
+    Private Function Serve(Content As Byte(), Optional Failures As Integer = 0) As String
         Dim Listener As New HttpListener
         Dim Address = "http://127.0.0.1:" + CStr(FreePort()) + "/"
         Listener.Prefixes.Add(Address)
@@ -23,7 +24,7 @@ Public Class UpdateTests
         Tasks.Task.Run(Sub()
                            Do
                                Dim Context = Listener.GetContext()
-                               Interlocked.Increment(Requests)
+                               If Interlocked.Increment(Requests) <= Failures Then Context.Response.StatusCode = 500
                                Context.Response.OutputStream.Write(Content, 0, Content.Length)
                                Context.Response.Close()
                            Loop
@@ -55,8 +56,11 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Public Sub FailedDownloadStillCallsInstall()
-        Assert.StartsWith(InstallLine, Assert.Single(RunUpdate("http://127.0.0.1:" + CStr(FreePort()) + "/aSysPanelSetup.msi")))
+    Public Sub FailedDownloadInstallsNothingAndRunsAgain()
+        Dim Address = Serve({1, 2, 3}, 1)
+        Assert.StartsWith(InstallLine, Assert.Single(RunUpdate(Address)))
+        Assert.Equal(2, Requests)
+        Assert.Equal({CByte(1), CByte(2), CByte(3)}, File.ReadAllBytes(SetupFile))
     End Sub
 
     <Fact>
