@@ -21,14 +21,14 @@ Public Class SettingsCodeFile
     End Sub
 
     Public Shared Sub LoadSettingsSub()
-        Dim IsItThisVer As String = "False"
+        Dim ConfigFileRead As String = "False"
         'this is set to True whilst running in LoadSettings because of the issue with Combobox trying to save additional Views on smaller window sizes
         globalvariables.GlobalLoadingSettings = "True"
 
         Try
             For Each line In File.ReadLines(globalvariables.localappdata + "\ValdaNix\aSysPanel\config.txt")
                 Dim CurrentLine = line
-                IsItThisVer = "True"
+                ConfigFileRead = "True"
                 If line.Contains("SettingsSize=") Then
                     CurrentLine = CurrentLine.Replace("SettingsSize=", "")
                     Const indexSplit As String = "##"
@@ -61,11 +61,9 @@ Public Class SettingsCodeFile
                     Dim LoadThis As ListViewItem
                     Const indexSplit As String = "##"
                     Dim units() As String = CurrentLine.Split(New String() {indexSplit}, StringSplitOptions.None)
-                    Dim MyToolsItems0 As String = units(0)
-                    Dim MyToolsItems1 As String = units(1)
 
-                    LoadThis = New ListViewItem(MyToolsItems0) With {
-                            .Tag = MyToolsItems1
+                    LoadThis = New ListViewItem(units(0)) With {
+                            .Tag = units(1)
                             }
                     Form1.MyTools_ListView.Items.Add(LoadThis)
                 End If
@@ -73,7 +71,7 @@ Public Class SettingsCodeFile
 
         Catch ex As Exception
 
-            If IsItThisVer = "False" Then
+            If ConfigFileRead = "False" Then
                 SettingsCodeFile.SaveSettingsSub()
                 Form1.Main_Menu_System_Settings_Label_Click(Form1.Main_Menu_System_Settings_Label, Nothing)
             End If
