@@ -37,7 +37,7 @@ Public Class UpdatingForm
 
         Dim FiletoInstall As String = globalvariables.localappdata + "\ValdaNix\aSysPanel\aSysPanelSetup.msi"
 
-        Dim InstallProcess As New ProcessStartInfo With {
+        Dim InstallStartInfo As New ProcessStartInfo With {
                             .FileName = "cmd.exe",
                             .Arguments = "/C msiexec /i " + Chr(34) + FiletoInstall + Chr(34) + " /qn /passive /norestart && timeout /t 05 /nobreak && " + Chr(34) + AppStartupPath + Chr(34),
                             .RedirectStandardOutput = True,
@@ -45,8 +45,8 @@ Public Class UpdatingForm
                             .CreateNoWindow = True
                         }
 
-        Dim InstallProcess2 = New Process With {.StartInfo = InstallProcess}
-        InstallProcess2.Start()
+        Dim InstallProcess = New Process With {.StartInfo = InstallStartInfo}
+        InstallProcess.Start()
 
         Update_Timer.Stop()
         End
@@ -57,7 +57,7 @@ Public Class UpdatingForm
         Dim AppStartupPath = Application.StartupPath + "\aSysPanel.exe"
         Dim FiletoInstall As String = globalvariables.localappdata + "\ValdaNix\aSysPanel\aSysPanelSetup.msi"
 
-        Dim InstallProcess As New ProcessStartInfo With {
+        Dim InstallStartInfo As New ProcessStartInfo With {
                                                         .FileName = "cmd.exe",
                                                         .Arguments = "/C msiexec /i " + Chr(34) + FiletoInstall + Chr(34) + " /qn /passive /norestart && timeout /t 05 /nobreak && " + Chr(34) + AppStartupPath + Chr(34),
                                                         .RedirectStandardOutput = True,
@@ -65,8 +65,8 @@ Public Class UpdatingForm
                                                         .CreateNoWindow = True
                                                     }
 
-        Dim InstallProcess2 = New Process With {.StartInfo = InstallProcess}
-        InstallProcess2.Start()
+        Dim InstallProcess = New Process With {.StartInfo = InstallStartInfo}
+        InstallProcess.Start()
 
         Update_Timer.Stop()
         End
