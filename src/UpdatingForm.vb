@@ -39,7 +39,7 @@ Public Class UpdatingForm
 
         Dim InstallStartInfo As New ProcessStartInfo With {
                             .FileName = "cmd.exe",
-                            .Arguments = "/C msiexec /i " + Chr(34) + FiletoInstall + Chr(34) + " /qn /passive /norestart && timeout /t 05 /nobreak && " + Chr(34) + AppStartupPath + Chr(34),
+                            .Arguments = "/C msiexec /i " + ControlChars.Quote + FiletoInstall + ControlChars.Quote + " /qn /passive /norestart && timeout /t 05 /nobreak && " + ControlChars.Quote + AppStartupPath + ControlChars.Quote,
                             .RedirectStandardOutput = True,
                             .UseShellExecute = False,
                             .CreateNoWindow = True
@@ -59,7 +59,7 @@ Public Class UpdatingForm
 
         Dim InstallStartInfo As New ProcessStartInfo With {
                                                         .FileName = "cmd.exe",
-                                                        .Arguments = "/C msiexec /i " + Chr(34) + FiletoInstall + Chr(34) + " /qn /passive /norestart && timeout /t 05 /nobreak && " + Chr(34) + AppStartupPath + Chr(34),
+                                                        .Arguments = "/C msiexec /i " + ControlChars.Quote + FiletoInstall + ControlChars.Quote + " /qn /passive /norestart && timeout /t 05 /nobreak && " + ControlChars.Quote + AppStartupPath + ControlChars.Quote,
                                                         .RedirectStandardOutput = True,
                                                         .UseShellExecute = False,
                                                         .CreateNoWindow = True

@@ -35,7 +35,7 @@ Public Class UpdateTests
     'Returns the lines that the stand-in cmd.exe logged
     Private Function RunUpdate(Address As String) As String()
         Dim LogFile = HomeFolder + "/cmd.log"
-        Dim Start As New ProcessStartInfo("mono", Chr(34) + Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "aSysPanel.exe") + Chr(34) + " /update") With {.UseShellExecute = False}
+        Dim Start As New ProcessStartInfo("mono", ControlChars.Quote + Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "aSysPanel.exe") + ControlChars.Quote + " /update") With {.UseShellExecute = False}
         Start.EnvironmentVariables("HOME") = HomeFolder
         Start.EnvironmentVariables.Remove("XDG_DATA_HOME")
         Start.EnvironmentVariables("PATH") = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs")) + ":" + Start.EnvironmentVariables("PATH")
